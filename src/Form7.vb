@@ -189,6 +189,8 @@ Public Class Form7
         ' txtcontador1 is hidden and only holds the clicked row index.
         txtcontador1.Text = row
         ' Indexes 1 to 4 follow the grid's column order: ARTICULO, PRECIO, CANTIDAD, PRECIOTOTAL.
+        ' The selection is reset first so that the same article fills its ID again.
+        cbxarticulos.SelectedIndex = -1
         cbxarticulos.Text = DGWARTICULOS.Item(1, row).Value
         txtpreciounitario.Text = DGWARTICULOS.Item(2, row).Value
         txtcantidad.Text = DGWARTICULOS.Item(3, row).Value
