@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 ''' <summary>
 ''' The program's shared connection to Ferretero and the command that Form7 uses.
 ''' </summary>
