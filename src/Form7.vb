@@ -15,7 +15,7 @@ Public Class Form7
     Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
         ' This adds the line to the grid only and writes nothing to the database.
         DGWARTICULOS.Rows.Add(txtIDARTICULO.Text, cbxarticulos.Text, txtpreciounitario.Text, txtcantidad.Text, txtImporte.Text)
-        cbxarticulos.Text = ""
+        cbxarticulos.SelectedIndex = -1
         txtpreciounitario.Text = ""
         txtcantidad.Text = ""
         txtImporte.Text = ""
@@ -100,7 +100,7 @@ Public Class Form7
         ' The grid row is added only after the insert returns, so a failed insert leaves the grid
         ' unchanged.
         DGWARTICULOS.Rows.Add(txtIDARTICULO.Text, cbxarticulos.Text, txtpreciounitario.Text, txtcantidad.Text, txtImporte.Text)
-        cbxarticulos.Text = ""
+        cbxarticulos.SelectedIndex = -1
         txtpreciounitario.Text = ""
         txtcantidad.Text = ""
         txtImporte.Text = ""
@@ -189,8 +189,6 @@ Public Class Form7
         ' txtcontador1 is hidden and only holds the clicked row index.
         txtcontador1.Text = row
         ' Indexes 1 to 4 follow the grid's column order: ARTICULO, PRECIO, CANTIDAD, PRECIOTOTAL.
-        ' The selection is reset first so that the same article fills its ID again.
-        cbxarticulos.SelectedIndex = -1
         cbxarticulos.Text = DGWARTICULOS.Item(1, row).Value
         txtpreciounitario.Text = DGWARTICULOS.Item(2, row).Value
         txtcantidad.Text = DGWARTICULOS.Item(3, row).Value
@@ -219,7 +217,7 @@ Public Class Form7
 
         comando.ExecuteNonQuery()
         MsgBox("Se Elimino Correctamente")
-        cbxarticulos.Text = ""
+        cbxarticulos.SelectedIndex = -1
         txtIDARTICULO.Text = ""
         txtpreciounitario.Text = ""
         txtcantidad.Text = ""
@@ -233,7 +231,7 @@ Public Class Form7
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
 
 
-        cbxarticulos.Text = ""
+        cbxarticulos.SelectedIndex = -1
         txtpreciounitario.Text = ""
         txtcantidad.Text = ""
         txtImporte.Text = ""
