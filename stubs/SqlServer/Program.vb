@@ -191,12 +191,14 @@ Module Program
         For Each v In rows
             w.Write(CByte(&HD1))
             For i = 0 To v.Length - 1
-                If kinds(i) = 1 Or kinds(i) = 2 Then
-                    w.Write(CByte(If(TypeOf v(i) Is DBNull, 0, 8)))
-                    If kinds(i) = 1 And Not TypeOf v(i) Is DBNull Then w.Write(CLng(v(i)))
-                    If kinds(i) = 2 And Not TypeOf v(i) Is DBNull Then w.Write(CDbl(v(i)))
-                ElseIf TypeOf v(i) Is DBNull Then
-                    w.Write(CUShort(&HFFFF))
+                If TypeOf v(i) Is DBNull Then
+                    If kinds(i) = 1 Or kinds(i) = 2 Then w.Write(CByte(0)) Else w.Write(CUShort(&HFFFF))
+                ElseIf kinds(i) = 1 Then
+                    w.Write(CByte(8))
+                    w.Write(CLng(v(i)))
+                ElseIf kinds(i) = 2 Then
+                    w.Write(CByte(8))
+                    w.Write(CDbl(v(i)))
                 Else
                     Dim b = Encoding.Unicode.GetBytes(v(i).ToString())
                     w.Write(CUShort(b.Length))
