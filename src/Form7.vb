@@ -8,6 +8,8 @@ Public Class Form7
     Dim xarticulo As String
     Dim cadena As String
     Public fila As Integer
+    ' Keeps a sale's total at the sum of its lines.
+    Const TOTALVENTA = "update Venta set total = (select coalesce(sum(precioTotal), 0) from Ventasitems where IDVenta = @idventa) where ID = @idventa"
     Private Sub Button2_Click(sender As Object, e As EventArgs)
         Me.Close()
     End Sub
@@ -49,22 +51,27 @@ Public Class Form7
 
         comando.Parameters.AddWithValue("@IDCliente", txtIDCLIENTE.Text)
         comando.Parameters.AddWithValue("@fecha", DTPVENTA.Text)
-        comando.Parameters.AddWithValue("@total", txtImporte.Text)
+        ' A new sale has no lines yet; Agregar Articulo and Eliminar keep the total at their sum.
+        comando.Parameters.AddWithValue("@total", 0)
 
         CONEXION.Open()
-        comando.ExecuteNonQuery()
-        MsgBox("Listo")
+        Try
+            comando.ExecuteNonQuery()
+            MsgBox("Listo")
 
-        ' The highest Venta ID is read after the insert and shown as the receipt number that later
-        ' lines use as IDVenta.
-        Dim da As New System.Data.SqlClient.SqlDataAdapter("select Max(ID) from Venta", CONEXION)
-        Dim ds As New DataSet()
-        da.Fill(ds, "datos")
-        If ds.Tables("datos").Rows.Count > 0 Then
-            txtIDVENTA.Text = ds.Tables("datos").Rows(0)(0).ToString
-        Else
-            MsgBox("Codigo no existe")
-        End If
+            ' The highest Venta ID is read after the insert and shown as the receipt number that later
+            ' lines use as IDVenta.
+            Dim da As New System.Data.SqlClient.SqlDataAdapter("select Max(ID) from Venta", CONEXION)
+            Dim ds As New DataSet()
+            da.Fill(ds, "datos")
+            If ds.Tables("datos").Rows.Count > 0 Then
+                txtIDVENTA.Text = ds.Tables("datos").Rows(0)(0).ToString
+            Else
+                MsgBox("Codigo no existe")
+            End If
+        Finally
+            CONEXION.Close()
+        End Try
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
@@ -95,18 +102,23 @@ Public Class Form7
         comando.Parameters.AddWithValue("@cantidad", cantidad)
         comando.Parameters.AddWithValue("@preciototal", precioTotal)
         CONEXION.Open()
-
-        comando.ExecuteNonQuery()
-        ' The grid row is added only after the insert returns, so a failed insert leaves the grid
-        ' unchanged.
-        DGWARTICULOS.Rows.Add(txtIDARTICULO.Text, cbxarticulos.Text, txtpreciounitario.Text, txtcantidad.Text, txtImporte.Text)
-        cbxarticulos.SelectedIndex = -1
-        txtpreciounitario.Text = ""
-        txtcantidad.Text = ""
-        txtImporte.Text = ""
-        txtIDARTICULO.Text = ""
-        MsgBox("Listo")
-        CONEXION.Close()
+        Try
+            comando.ExecuteNonQuery()
+            comando = New SqlCommand(TOTALVENTA, CONEXION)
+            comando.Parameters.AddWithValue("@idventa", idventa)
+            comando.ExecuteNonQuery()
+            ' The grid row is added only after the insert returns, so a failed insert leaves the grid
+            ' unchanged.
+            DGWARTICULOS.Rows.Add(txtIDARTICULO.Text, cbxarticulos.Text, txtpreciounitario.Text, txtcantidad.Text, txtImporte.Text)
+            cbxarticulos.SelectedIndex = -1
+            txtpreciounitario.Text = ""
+            txtcantidad.Text = ""
+            txtImporte.Text = ""
+            txtIDARTICULO.Text = ""
+            MsgBox("Listo")
+        Finally
+            CONEXION.Close()
+        End Try
     End Sub
 
     Private Sub Button2_Click_1(sender As Object, e As EventArgs) Handles Button2.Click
@@ -117,12 +129,12 @@ Public Class Form7
 
     Private Sub cbxarticulos_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbxarticulos.SelectedIndexChanged
 
+        Dim Coneccion As SqlConnection = New SqlConnection("server=localhost; database=Ferretero ;integrated security = true")
         Try
             ' These are cleared first because the reader loop below appends rather than assigns;
             ' otherwise the previous article's ID and price would run together with the new ones.
             txtpreciounitario.Text = ""
             txtIDARTICULO.Text = ""
-            Dim Coneccion As SqlConnection = New SqlConnection("server=localhost; database=Ferretero ;integrated security = true")
             Coneccion.Open()
             Dim nombre As String = cbxarticulos.Text
 
@@ -138,18 +150,23 @@ Public Class Form7
                 txtIDARTICULO.AppendText(RECIBIR("ID"))
                 txtpreciounitario.AppendText(RECIBIR("preciounitario"))
             End While
-
-            Coneccion.Close()
         Catch ex As Exception
             MessageBox.Show("Error de ejecución")
+        Finally
+            ' Closing the connection also closes the reader.
+            Coneccion.Close()
         End Try
     End Sub
 
     Private Sub txtcantidad_LostFocus(sender As Object, e As EventArgs) Handles txtcantidad.LostFocus
 
         ' VB converts both texts to numbers before multiplying. For example, price 2.5 and
-        ' quantity 4 give 10.
-        txtImporte.Text = txtpreciounitario.Text * txtcantidad.Text
+        ' quantity 4 give 10. Without two numbers Sub Total stays empty.
+        If IsNumeric(txtpreciounitario.Text) And IsNumeric(txtcantidad.Text) Then
+            txtImporte.Text = txtpreciounitario.Text * txtcantidad.Text
+        Else
+            txtImporte.Text = ""
+        End If
     End Sub
 
     Private Sub txtID_LostFocus(sender As Object, e As EventArgs) Handles txtDNI.LostFocus
@@ -214,8 +231,14 @@ Public Class Form7
         comando.Parameters.AddWithValue("@idventa", txtIDVENTA.Text)
         comando.Parameters.AddWithValue("@idarticulo", txtIDARTICULO.Text)
         CONEXION.Open()
-
-        comando.ExecuteNonQuery()
+        Try
+            comando.ExecuteNonQuery()
+            comando = New SqlCommand(TOTALVENTA, CONEXION)
+            comando.Parameters.AddWithValue("@idventa", txtIDVENTA.Text)
+            comando.ExecuteNonQuery()
+        Finally
+            CONEXION.Close()
+        End Try
         MsgBox("Se Elimino Correctamente")
         cbxarticulos.SelectedIndex = -1
         txtIDARTICULO.Text = ""
@@ -251,7 +274,7 @@ Public Class Form7
         Dim cantidad As Double = 0.0
         Dim row As New DataGridViewRow
         For Each row In DGWARTICULOS.Rows()
-            cantidad = cantidad + Convert.ToDouble(row.Cells("PRECIOTOTAL").Value)
+            If IsNumeric(row.Cells("PRECIOTOTAL").Value) Then cantidad = cantidad + Convert.ToDouble(row.Cells("PRECIOTOTAL").Value)
 
         Next
         LBLTOTAL.Text = Convert.ToString(cantidad)

@@ -117,6 +117,9 @@ Public Class Form7Tests
     Sub LeavingCantidad_SetsSubTotal()
         Linea("Martillo", "4")
         Assert.Equal("10", Campo("txtImporte").Text)
+        Campo("txtcantidad").Text = ""
+        Salir("txtcantidad")
+        Assert.Equal("", Campo("txtImporte").Text)
     End Sub
 
     <Fact>
@@ -125,6 +128,7 @@ Public Class Form7Tests
         Assert.Equal({"Listo"}, mensajes)
         Assert.Equal(Consultar("select Max(ID) from Venta"), venta)
         Assert.Equal("1", Consultar("select IDCliente from Venta where ID = " & venta))
+        Assert.Equal("0", Consultar("select total from Venta where ID = " & venta))
     End Sub
 
     <Fact>
@@ -134,6 +138,7 @@ Public Class Form7Tests
         Clic("Button3")
         Assert.Equal({"1 Martillo 2.5 4 10"}, Lineas())
         Assert.Equal("1", Consultar("select count(*) from Ventasitems where IDVenta = " & venta & " and IDArticulo = 1 and cantidad = 4 and precioTotal = 10"))
+        Assert.Equal("10", Consultar("select total from Venta where ID = " & venta))
         Assert.All({"cbxarticulos", "txtIDARTICULO", "txtpreciounitario", "txtcantidad", "txtImporte"}, Sub(c) Assert.Equal("", Campo(c).Text))
         Assert.Equal({"Listo", "Listo"}, mensajes)
     End Sub
@@ -174,6 +179,7 @@ Public Class Form7Tests
         Clic("Button1")
         Assert.Equal({"2 Destornillador 1.75 2 3.5"}, Lineas())
         Assert.Equal("2", Consultar("select group_concat(IDArticulo) from Ventasitems where IDVenta = " & venta))
+        Assert.Equal("3.5", Consultar("select total from Venta where ID = " & venta))
         Assert.Equal("Se Elimino Correctamente", mensajes.Last())
     End Sub
 
@@ -195,6 +201,9 @@ Public Class Form7Tests
         Linea("Martillo", "4")
         Clic("Button7")
         Linea("Destornillador", "2")
+        Clic("Button7")
+        ' A line added without a quantity has no PRECIO TOTAL.
+        Elegir("Martillo")
         Clic("Button7")
         Clic("Button5")
         Assert.Equal("13.5", Campo("LBLTOTAL").Text)

@@ -102,13 +102,18 @@ Module Program
         Dim args As New Dictionary(Of String, Object)
         While p < m.Length
             Dim name = Encoding.Unicode.GetString(m, p + 1, m(p) * 2)
-            p += 1 + m(p) * 2 + 1 + 8 ' name, status, NVARCHAR type info
-            Dim n = BitConverter.ToUInt16(m, p)
-            p += 2
+            p += 1 + m(p) * 2 + 1 ' name, status
             Dim value As Object = DBNull.Value
-            If n <> &HFFFF Then
-                value = Encoding.Unicode.GetString(m, p, n)
-                p += n
+            If m(p) = &H26 Then ' INTN: type, size, then the value's size and bytes
+                If m(p + 2) = 4 Then value = BitConverter.ToInt32(m, p + 3)
+                p += 3 + m(p + 2)
+            Else ' NVARCHAR: type info, then the value's size and bytes
+                Dim n = BitConverter.ToUInt16(m, p + 8)
+                p += 10
+                If n <> &HFFFF Then
+                    value = Encoding.Unicode.GetString(m, p, n)
+                    p += n
+                End If
             End If
             values.Add(value)
             If values.Count > 2 Then args(name) = value
