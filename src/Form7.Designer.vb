@@ -47,7 +47,7 @@ Partial Class Form7
         Me.Label4 = New System.Windows.Forms.Label()
         Me.Button7 = New System.Windows.Forms.Button()
         Me.DGWARTICULOS = New System.Windows.Forms.DataGridView()
-        Me.n = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.ID = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.ARTICULO = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.PRECIO = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.CANTIDAD = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -303,18 +303,18 @@ Partial Class Form7
         Me.DGWARTICULOS.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.DGWARTICULOS.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
         Me.DGWARTICULOS.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.DGWARTICULOS.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.n, Me.ARTICULO, Me.PRECIO, Me.CANTIDAD, Me.PRECIOTOTAL})
+        Me.DGWARTICULOS.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ID, Me.ARTICULO, Me.PRECIO, Me.CANTIDAD, Me.PRECIOTOTAL})
         Me.DGWARTICULOS.Location = New System.Drawing.Point(27, 272)
         Me.DGWARTICULOS.Name = "DGWARTICULOS"
         Me.DGWARTICULOS.Size = New System.Drawing.Size(542, 138)
         Me.DGWARTICULOS.TabIndex = 51
         '
-        'n
+        'ID
         '
-        Me.n.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
-        Me.n.HeaderText = "Id"
-        Me.n.Name = "n"
-        Me.n.Width = 50
+        Me.ID.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.ID.HeaderText = "Id"
+        Me.ID.Name = "ID"
+        Me.ID.Width = 50
         '
         'ARTICULO
         '
@@ -488,7 +488,7 @@ Partial Class Form7
     Friend WithEvents Panel1 As Panel
     Friend WithEvents Button1 As Button
     Friend WithEvents Label4 As Label
-    Friend WithEvents n As DataGridViewTextBoxColumn
+    Friend WithEvents ID As DataGridViewTextBoxColumn
     Friend WithEvents ARTICULO As DataGridViewTextBoxColumn
     Friend WithEvents PRECIO As DataGridViewTextBoxColumn
     Friend WithEvents CANTIDAD As DataGridViewTextBoxColumn

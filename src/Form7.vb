@@ -169,7 +169,7 @@ Public Class Form7
         End If
     End Sub
 
-    Private Sub txtID_LostFocus(sender As Object, e As EventArgs) Handles txtDNI.LostFocus
+    Private Sub txtDNI_LostFocus(sender As Object, e As EventArgs) Handles txtDNI.LostFocus
         Dim CONEXIONSTRING As String
         CONEXIONSTRING = "Data Source=localhost;Initial Catalog=Ferretero;Integrated Security=True"
 
@@ -271,12 +271,12 @@ Public Class Form7
     End Sub
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
-        Dim cantidad As Double = 0.0
+        Dim total As Double = 0.0
         Dim row As New DataGridViewRow
         For Each row In DGWARTICULOS.Rows()
-            If IsNumeric(row.Cells("PRECIOTOTAL").Value) Then cantidad = cantidad + Convert.ToDouble(row.Cells("PRECIOTOTAL").Value)
+            If IsNumeric(row.Cells("PRECIOTOTAL").Value) Then total = total + Convert.ToDouble(row.Cells("PRECIOTOTAL").Value)
 
         Next
-        LBLTOTAL.Text = Convert.ToString(cantidad)
+        LBLTOTAL.Text = Convert.ToString(total)
     End Sub
 End Class
