@@ -197,12 +197,11 @@ Public Class Form7
 
     Private Sub DGWARTICULOS_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DGWARTICULOS.CellContentClick
 
-        fila = 0
-        fila = DGWARTICULOS.CurrentCell.RowIndex.ToString
+        fila = DGWARTICULOS.CurrentCell.RowIndex
     End Sub
 
     Private Sub DGWARTICULOS_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DGWARTICULOS.CellClick
-        Dim row = DGWARTICULOS.CurrentRow.Index()
+        Dim row = DGWARTICULOS.CurrentRow.Index
         ' txtcontador1 is hidden and only holds the clicked row index.
         txtcontador1.Text = row
         ' Indexes 1 to 4 follow the grid's column order: ARTICULO, PRECIO, CANTIDAD, PRECIOTOTAL.
@@ -272,8 +271,7 @@ Public Class Form7
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         Dim total As Double = 0.0
-        Dim row As New DataGridViewRow
-        For Each row In DGWARTICULOS.Rows()
+        For Each row As DataGridViewRow In DGWARTICULOS.Rows
             If IsNumeric(row.Cells("PRECIOTOTAL").Value) Then total = total + Convert.ToDouble(row.Cells("PRECIOTOTAL").Value)
 
         Next
